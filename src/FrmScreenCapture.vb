@@ -146,7 +146,7 @@ Public Class FrmScreenCapture
             If CB_Preview.Checked Then pic.Image = img2
 
             ' Only "Timer" writes files, one per screen per call, named to the millisecond.
-            If typ = "Timer" Then img2.Save(FilePath & "\" & String.Format("{0:yyyyMMdd_HHmmss}", DateTime.Now) & String.Format("{0:000}", DateTime.Now.Millisecond) & ".png", Imaging.ImageFormat.Png)
+            If typ = "Timer" Then img2.Save(FilePath & "/" & String.Format("{0:yyyyMMdd_HHmmss}", DateTime.Now) & String.Format("{0:000}", DateTime.Now.Millisecond) & ".png", Imaging.ImageFormat.Png)
         Next
 
         If CB_Preview.Checked Then  '实时预览
