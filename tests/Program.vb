@@ -30,10 +30,14 @@ Friend Class Program
         End Get
     End Property
 
-    ''' <summary>Shows the main window and waits until the folder has been chosen at its start.</summary>
+    ''' <summary>
+    ''' Shows the main window, waits until the folder has been chosen at its start, then opens the
+    ''' settings tab, whose buttons only take clicks while it shows.
+    ''' </summary>
     Public Sub Show()
         Window.Show()
         Assert.True(Pump(Function() Window.lab_SavePath.Text = Folder), "no folder chosen")
+        Window.TabControl1.SelectedTab = Window.TabPage2
     End Sub
 
     Public Function Pump(done As Func(Of Boolean), Optional seconds As Double = 10) As Boolean
