@@ -171,8 +171,8 @@ Public Class FrmScreenCapture
     Private Sub Form1_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
         ' These margins size the panel and tab control to the form, and the panel change then
         ' drives SizeChanged.
-        Panel_Screen.Width = Me.Width - 41
-        Panel_Screen.Height = Me.Height - 94
+        Panel_Screen.Width = Math.Max(Me.Width - 41, 1)
+        Panel_Screen.Height = Math.Max(Me.Height - 94, 1)
 
         TabControl1.Width = Me.Width - 41
         TabControl1.Height = Me.Height - 63

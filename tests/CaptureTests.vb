@@ -24,6 +24,11 @@ Public Class CaptureTests
             Dim stopped = p.Pngs().Length
             p.Pump(Function() False, 1)
             Assert.Equal(stopped, p.Pngs().Length)
+
+            ' Shrunk to below the panel's margin, as a minimized window is, it still captures.
+            p.Window.Height = 60
+            p.Window.btn_Start.PerformClick()
+            Assert.True(p.Pump(Function() p.Pngs().Length > stopped), "no capture in a shrunk window")
         End Using
     End Sub
 
