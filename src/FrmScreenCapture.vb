@@ -126,6 +126,10 @@ Public Class FrmScreenCapture
         Panel_Screen.BackgroundImageLayout = ImageLayout.Zoom
         ' Clearing first keeps only this call's boxes, so the centring loop below offsets each box
         ' once.
+        For Each old As PictureBox In Panel_Screen.Controls.OfType(Of PictureBox).ToArray()
+            If old.Image IsNot Nothing Then old.Image.Dispose()
+            old.Dispose()
+        Next
         Panel_Screen.Controls.Clear()
 
         For i = 0 To Screen.AllScreens.Length - 1

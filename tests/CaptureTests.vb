@@ -61,6 +61,8 @@ Public Class CaptureTests
             p.Window.btn_Start.PerformClick()
             Dim panel = p.Window.Panel_Screen
             Assert.True(p.Pump(Function() panel.Controls.OfType(Of PictureBox).Count(Function(b) b.Image IsNot Nothing) = Screen.AllScreens.Length))
+            Dim shown = panel.Controls(0)
+            Assert.True(p.Pump(Function() shown.IsDisposed), "replaced preview box not released")
             p.Window.btn_Stop.PerformClick()
             p.Window.Width += 100
             Assert.Equal(p.Window.Width - 41, panel.Width)
