@@ -233,6 +233,7 @@ Public Class FrmScreenCapture
         Dim hWnd As Integer = Me.Handle.ToInt32
 
         ' 尝试注册热键
+        UnregisterHotKey(hWnd, idHotKey)
         ret = RegisterHotKey(hWnd, idHotKey, Modifiers, uVirtKey1)
         If ret = 0 Then
             MessageBox.Show("注册热键失败,请使用其它热键!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Stop)

@@ -5,6 +5,7 @@ Public Class HotkeyTests
     Private Declare Function XGrabKey Lib "libX11.so.6" (display As IntPtr, keycode As Integer, modifiers As Integer, window As IntPtr, ownerEvents As Integer, pointerMode As Integer, keyboardMode As Integer) As Integer
     Private Declare Function XSync Lib "libX11.so.6" (display As IntPtr, discard As Integer) As Integer
     Private Declare Function XCloseDisplay Lib "libX11.so.6" (display As IntPtr) As Integer
+    Private Declare Function XPending Lib "libX11.so.6" (display As IntPtr) As Integer
 
     <Fact>
     Public Sub Hotkey_TogglesAutoCapture_AndSavesOnePngPerScreenWhenManual()
@@ -22,6 +23,27 @@ Public Class HotkeyTests
             p.Pump(Function() False, 1.5)
             Assert.Equal(before + Screen.AllScreens.Length, p.Pngs().Length)
             Assert.False(p.Window.Timer1.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Hotkey_ChangedInSettings_TakesTheNewKey_AndLetsGoOfTheOld()
+        Using p As New Program()
+            p.Show()
+            p.Window.CB_Key2.Focus()
+            p.Window.CB_Key2.SelectedIndex = 4
+            p.Press("alt+e")
+            Assert.True(p.Pump(Function() p.Window.Timer1.Enabled), "capture not started by Alt+E")
+            Dim other = XOpenDisplay(IntPtr.Zero)
+            Try
+                XGrabKey(other, XKeysymToKeycode(other, New IntPtr(&H64)), 8, XDefaultRootWindow(other), 1, 1, 1)
+                XSync(other, 0)
+                p.Press("alt+d")
+                ' The press reaches this second client only if the program let go of Alt+D.
+                Assert.True(p.Pump(Function() XPending(other) > 0, 2), "Alt+D still held")
+            Finally
+                XCloseDisplay(other)
+            End Try
         End Using
     End Sub
 
