@@ -121,7 +121,9 @@ Public Class FrmScreenCapture
         If typ = "UPDATE" Or typ = "REPAINT" Then   '更新预览图或initial时才截屏
             gr.CopyFromScreen(Panel_Screen.PointToScreen(New Point(0, 0)).X, Panel_Screen.PointToScreen(New Point(0, 0)).Y, 0, 0, Panel_Screen.Bounds.Size)
         End If
+        gr.Dispose()
 
+        If Panel_Screen.BackgroundImage IsNot Nothing Then Panel_Screen.BackgroundImage.Dispose()
         Panel_Screen.BackgroundImage = img
         Panel_Screen.BackgroundImageLayout = ImageLayout.Zoom
         ' Clearing first keeps only this call's boxes, so the centring loop below offsets each box
@@ -147,10 +149,12 @@ Public Class FrmScreenCapture
             Dim img2 As New Bitmap(Screen.AllScreens(i).Bounds.Width, Screen.AllScreens(i).Bounds.Height)
             Dim gr2 As Graphics = Graphics.FromImage(img2)
             gr2.CopyFromScreen(Screen.AllScreens(i).Bounds.X, Screen.AllScreens(i).Bounds.Y, 0, 0, Screen.AllScreens(i).Bounds.Size)
+            gr2.Dispose()
             If CB_Preview.Checked Then pic.Image = img2
 
             ' Only "Timer" writes files, one per screen per call, named to the millisecond.
             If typ = "Timer" Then img2.Save(FilePath & "/" & String.Format("{0:yyyyMMdd_HHmmss}", DateTime.Now) & String.Format("{0:000}", DateTime.Now.Millisecond) & ".png", Imaging.ImageFormat.Png)
+            If Not CB_Preview.Checked Then img2.Dispose()
         Next
 
         If CB_Preview.Checked Then  '实时预览
@@ -165,6 +169,7 @@ Public Class FrmScreenCapture
             Next
 
             Panel_Screen.BackgroundImage = Nothing
+            img.Dispose()
             ' One "UPDATE" call triggers exactly one "REPAINT" pass. "REPAINT" does not recurse
             ' further.
             If typ = "UPDATE" Then UpdateScreen("REPAINT")
