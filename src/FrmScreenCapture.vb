@@ -42,6 +42,7 @@ Public Class FrmScreenCapture
                                 Timer_Status(True)  '若未开始捕获，则启动截图timer
                             Else
                                 Timer_Status(False)   '停止捕获
+                                time_count = 0
                             End If
                         Else    '手动捕获模式
                             ' Manual mode reuses "Timer" so each hotkey press saves one image per
@@ -78,7 +79,7 @@ Public Class FrmScreenCapture
 
     Private Sub Btn_Stop_Click(sender As Object, e As EventArgs) Handles btn_Stop.Click
         Timer_Status(False)
-        ' Only the Stop button clears the elapsed count here.
+        ' The Stop button and the hotkey both clear the elapsed count.
         time_count = 0
     End Sub
 
