@@ -25,7 +25,6 @@ Public Class FrmScreenCapture
     Protected Overrides Sub WndProc(ByRef m As Message)
         Dim ta As New TaLong
         Dim t2Int As New T2Int
-        Const WM_HOTKEY As Integer = &H312
 
         Select Case m.Msg
             Case WM_HOTKEY
@@ -219,8 +218,8 @@ Public Class FrmScreenCapture
         ' This id must stay the same for the WParam check in WndProc and for UnregisterHotKey on
         ' closing.
         idHotKey = 100
-        ' Win32 modifier flag 1 is Alt and 2 is Ctrl. This matches the default CB_Key1 index 1.
-        Modifiers = 1
+        ' Alt matches the default CB_Key1 index 1.
+        Modifiers = MOD_ALT
         uVirtKey1 = Keys.D
         Update_RegistKey()
     End Sub
@@ -266,9 +265,9 @@ Public Class FrmScreenCapture
     Private Sub CB_Key1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CB_Key1.SelectedIndexChanged
         Select Case CB_Key1.SelectedIndex
             Case 0
-                Modifiers = 2
+                Modifiers = MOD_CONTROL
             Case 1
-                Modifiers = 1
+                Modifiers = MOD_ALT
         End Select
         ' SelectedIndex is also set in New. The focus test limits re-registration to user changes.
         If CB_Key1.Focused Then Update_RegistKey()   '只在combobox具有焦点的时候才更新热键
