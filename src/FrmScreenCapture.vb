@@ -162,10 +162,10 @@ Public Class FrmScreenCapture
                 ' Shifts every box so the middle of the combined desktop sits in the middle of the
                 ' panel. Example: bounds -1920..1920 and Ratio 6 give an offset of 0, so a 759
                 ' wide panel adds 379, and the left screen at -320 moves to 59.
-                Panel_Screen.Controls(i).Top += (Panel_Screen.Height / 2 - CDbl(Bound_Bottom + Bound_Top) / Ratio / 2)
+                Panel_Screen.Controls(i).Top += (Panel_Screen.Height / 2 - (Bound_Bottom + Bound_Top) / Ratio / 2)
                 '最近更新：修改为Bound的X和Y，或者屏幕的Bound宽度或高度减去最小的Bound_left(top)
                 '修改上下左右坐标，保证所有Picturebox中图片连续，实现截取范围连续的效果
-                Panel_Screen.Controls(i).Left += (Panel_Screen.Width / 2 - CDbl(Bound_Right + Bound_Left) / Ratio / 2)
+                Panel_Screen.Controls(i).Left += (Panel_Screen.Width / 2 - (Bound_Right + Bound_Left) / Ratio / 2)
             Next
 
             Panel_Screen.BackgroundImage = Nothing
