@@ -258,10 +258,6 @@ Public Class FrmScreenCapture
         End If
     End Sub
 
-    Private Sub Panel_Screen_Resize(sender As Object, e As EventArgs) Handles Panel_Screen.Resize
-        Dim tmp = Me.WindowState
-    End Sub
-
     Private Sub CB_Key1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CB_Key1.SelectedIndexChanged
         Select Case CB_Key1.SelectedIndex
             Case 0
