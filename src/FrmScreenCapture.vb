@@ -177,7 +177,7 @@ Public Class FrmScreenCapture
         GC.Collect()
     End Sub
 
-    Private Sub Form1_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
+    Private Sub FrmScreenCapture_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
         ' These margins size the panel and tab control to the form, and the panel change then
         ' drives SizeChanged.
         Panel_Screen.Width = Math.Max(Me.Width - 41, 1)
@@ -244,7 +244,7 @@ Public Class FrmScreenCapture
             MessageBox.Show("注册热键失败,请使用其它热键!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End If
     End Sub
-    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
+    Private Sub FrmScreenCapture_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
         UnregisterHotKey(Me.Handle.ToInt32, idHotKey)
     End Sub
 
